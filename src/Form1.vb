@@ -37,12 +37,12 @@ Public Class Form1
         ' The form is made transparent before CopyFromScreen so it is not drawn into the capture.
         Me.Opacity = 0
 
-        Dim ScreenSnap As New Bitmap(800, 1000, System.Drawing.Imaging.PixelFormat.Format64bppPArgb)
+        Dim ScreenSnap As New Bitmap(800, 1000, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
         ScreenSnap.SetResolution(300, 300)
 
         ' Only the primary screen is captured. Other monitors are left out.
         Dim rect As Rectangle = Screen.PrimaryScreen.Bounds 'get bounds of main screen
-        ScreenSnap = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format64bppArgb) 'get ready to draw on bitmap
+        ScreenSnap = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format32bppArgb) 'get ready to draw on bitmap
         Dim graph As Graphics = Graphics.FromImage(ScreenSnap)
         graph.CopyFromScreen(rect.X, rect.Y, 0, 0, rect.Size, CopyPixelOperation.SourceCopy) 'draw
 
@@ -95,7 +95,7 @@ Public Class Form1
         If My.Settings.SaveFolder = Nothing Then
             ' The save path here must match the one rebuilt below for LastSS, the upload and the
             ' desktop copy, or those steps look for a file that was not written.
-            Dim Auto As String = System.IO.Path.Combine(Appdata + "\ScreenSnaps", SaveSnap.FileName + ".jpg")
+            Dim Auto As String = System.IO.Path.Combine(Appdata, "ScreenSnaps", SaveSnap.FileName + ".jpg")
             CapturedImage.Save(Auto, System.Drawing.Imaging.ImageFormat.Jpeg)
         Else
             Dim Checkforfolder As String = System.IO.Path.Combine(My.Settings.SaveFolder, SaveSnap.FileName + ".jpg")
@@ -154,11 +154,11 @@ Public Class Form1
 
         Me.Opacity = 0
 
-        Dim ScreenSnap As New Bitmap(800, 1000, System.Drawing.Imaging.PixelFormat.Format64bppPArgb)
+        Dim ScreenSnap As New Bitmap(800, 1000, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
         ScreenSnap.SetResolution(300, 300)
 
         Dim rect As Rectangle = Screen.PrimaryScreen.Bounds 'get bounds of main screen
-        ScreenSnap = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format64bppArgb) 'get ready to draw on bitmap
+        ScreenSnap = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format32bppArgb) 'get ready to draw on bitmap
         Dim graph As Graphics = Graphics.FromImage(ScreenSnap)
         graph.CopyFromScreen(rect.X, rect.Y, 0, 0, rect.Size, CopyPixelOperation.SourceCopy) 'draw
 
@@ -202,7 +202,7 @@ Public Class Form1
         End If
 
         If My.Settings.SaveFolder = Nothing Then
-            Dim Auto As String = System.IO.Path.Combine(Appdata + "\ScreenSnaps", SaveSnap.FileName + ".jpg")
+            Dim Auto As String = System.IO.Path.Combine(Appdata, "ScreenSnaps", SaveSnap.FileName + ".jpg")
             CapturedImage.Save(Auto, System.Drawing.Imaging.ImageFormat.Jpeg)
         Else
             Dim Checkforfolder As String = System.IO.Path.Combine(My.Settings.SaveFolder, SaveSnap.FileName + ".jpg")
@@ -431,6 +431,7 @@ Public Class Form1
     End Sub
 
     Private Sub MenuItem11_Click(sender As Object, e As EventArgs) Handles MenuItem11.Click '#3 quit
+        NotifyIcon1.Dispose() ' under Mono a tray icon left to the finalizer can hang the exit
         Application.Exit()
     End Sub
 
@@ -463,9 +464,21 @@ Public Class Form1
     Private Sub MenuItem8_Click(sender As Object, e As EventArgs) Handles MenuItem8.Click
         ' Opens the same folder the captures are saved to, using the same empty-setting fallback.
         If My.Settings.SaveFolder = Nothing Then
-            System.Diagnostics.Process.Start(Appdata + "\ScreenSnaps") 'default folder
+            OpenInShell(System.IO.Path.Combine(Appdata, "ScreenSnaps")) 'default folder
         Else
-            System.Diagnostics.Process.Start(My.Settings.SaveFolder) 'custom folder
+            OpenInShell(My.Settings.SaveFolder) 'custom folder
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Hands a folder or web address to the shell. Mono's Process.Start never reaches its xdg-open
+    ''' fallback, so off Windows the target goes to xdg-open directly.
+    ''' </summary>
+    Private Sub OpenInShell(ByVal Target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", """" + Target + """")
+        Else
+            System.Diagnostics.Process.Start(Target)
         End If
     End Sub
 

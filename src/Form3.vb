@@ -74,7 +74,7 @@ Err:
         Dim proc As New Process()
         ' The "runas" verb asks Windows for elevation; the new instance is started before this one
         ' exits.
-        proc.StartInfo.FileName = Application.StartupPath & "\screensnap.exe"
+        proc.StartInfo.FileName = IO.Path.Combine(Application.StartupPath, "ScreenSnap.exe")
         proc.StartInfo.Verb = "runas"
         proc.Start()
         Application.Exit()
@@ -86,6 +86,7 @@ Err:
         If FolderBrowserDialog1.SelectedPath = vbNullString Then
         Else
             My.Settings.SaveFolder = FolderBrowserDialog1.SelectedPath
+            Label4.Text = My.Settings.SaveFolder
         End If
 
     End Sub
@@ -95,6 +96,7 @@ Err:
         If ans = MsgBoxResult.Yes Then
             My.Settings.SaveFolder = Nothing
             My.Settings.Save()
+            Label4.Text = Appdata & "\ScreenSnaps"
             MsgBox("ScreenSnaps will now be saved in their default location (Appdata).")
         ElseIf ans = MsgBoxResult.No Then
 
