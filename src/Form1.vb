@@ -300,7 +300,7 @@ Public Class Form1
         Dim values As New System.Collections.Specialized.NameValueCollection
         Try
             values.Add("image", Convert.ToBase64String(System.IO.File.ReadAllBytes(image)))
-            Dim byResponse() As Byte = MyWebClient.UploadValues("https://api.imgur.com/3/image", values)
+            Dim byResponse() As Byte = MyWebClient.UploadValues(My.Settings.UploadURL, values)
             Dim sResponse As String = System.Text.Encoding.ASCII.GetString(byResponse)
             ' The reply is matched with a regex, not parsed as JSON. Example: the fragment
             ' "link":"a\/b.jpg" becomes a/b.jpg after the quotes are stripped and \/ is turned
@@ -360,15 +360,18 @@ Public Class Form1
         Form4.Hide()
         Me.Hide()
         ' The update check runs on a worker thread so the network calls do not block startup.
+        ' It reads My.Settings there, so they are read here first: My.Application is one per thread,
+        ' and only this thread's saves the settings on exit.
+        Dim PingHost As String = My.Settings.PingHost
         BackgroundWorker1.RunWorkerAsync()
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' The whole update check is skipped when the ping fails, leaving UpdateURL empty, which
         ' MenuItem13 treats as no update.
-        If My.Computer.Network.Ping("www.pastebin.com") Then
+        If My.Computer.Network.Ping(My.Settings.PingHost) Then
             Dim NewVersion As String
-            Dim ReadPastebin As Net.HttpWebRequest = System.Net.WebRequest.Create("https://updates.example/screensnap/version.txt")
+            Dim ReadPastebin As Net.HttpWebRequest = System.Net.WebRequest.Create(My.Settings.VersionURL)
             Dim PastebinResponse As Net.HttpWebResponse = ReadPastebin.GetResponse
             Dim PastebinReader As New System.IO.StreamReader(PastebinResponse.GetResponseStream)
             Dim PastebinString As String = PastebinReader.ReadToEnd
@@ -391,7 +394,7 @@ Public Class Form1
             If FromPastebin.Contains(NewVersion) Then
                 UpdateURL = "None"
             Else
-                Dim GetGist As Net.HttpWebRequest = System.Net.WebRequest.Create("https://updates.example/screensnap/version.txt")
+                Dim GetGist As Net.HttpWebRequest = System.Net.WebRequest.Create(My.Settings.VersionURL)
                 Dim GetGistResponse As Net.WebResponse = GetGist.GetResponse()
                 Dim GistStream As System.IO.Stream = GetGistResponse.GetResponseStream()
                 Dim GistReader As New System.IO.StreamReader(GistStream)
@@ -487,7 +490,7 @@ Public Class Form1
         If UpdateURL = "None" OrElse UpdateURL = "" Then
             MsgBox("There are no updates available at this time.", MsgBoxStyle.Information, "No Update Available")
         ElseIf Uri.TryCreate(UpdateURL.Trim(), UriKind.Absolute, DownloadUri) AndAlso (DownloadUri.Scheme = Uri.UriSchemeHttps OrElse DownloadUri.Scheme = Uri.UriSchemeHttp) Then
-            System.Diagnostics.Process.Start(DownloadUri.AbsoluteUri)
+            OpenInShell(DownloadUri.AbsoluteUri)
         Else
             MsgBox("There are no updates available at this time.", MsgBoxStyle.Information, "No Update Available")
         End If

@@ -77,6 +77,7 @@ Err:
         proc.StartInfo.FileName = IO.Path.Combine(Application.StartupPath, "ScreenSnap.exe")
         proc.StartInfo.Verb = "runas"
         proc.Start()
+        Form1.NotifyIcon1.Dispose() ' as Close does: under Mono a tray icon left to the finalizer can hang the exit
         Application.Exit()
     End Sub
 

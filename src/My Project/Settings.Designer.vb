@@ -97,6 +97,42 @@ Namespace My
                 Me("OpenStartup") = value
             End Set
         End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://api.imgur.com/3/image")>  _
+        Public Property UploadURL() As String
+            Get
+                Return CType(Me("UploadURL"),String)
+            End Get
+            Set
+                Me("UploadURL") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("www.pastebin.com")>  _
+        Public Property PingHost() As String
+            Get
+                Return CType(Me("PingHost"),String)
+            End Get
+            Set
+                Me("PingHost") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://updates.example/screensnap/version.txt")>  _
+        Public Property VersionURL() As String
+            Get
+                Return CType(Me("VersionURL"),String)
+            End Get
+            Set
+                Me("VersionURL") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

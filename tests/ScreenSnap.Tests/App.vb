@@ -21,6 +21,12 @@ Public Module App
             Runner.Start()
             WaitFor(Function() Application.OpenForms.OfType(Of Form1).Any(Function(Form) Form.IsHandleCreated))
             Main = Application.OpenForms.OfType(Of Form1).First()
+            ' Closes it as the user does before the test domain goes: under Mono, forms left to the
+            ' finalizer after their thread is killed hang the test host.
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                                                                 Main.Invoke(Sub() Main.MenuItem11.PerformClick())
+                                                                 Runner.Join(10000)
+                                                             End Sub
         End If
         If Wait Then Main.Invoke(Work) Else Main.BeginInvoke(Work)
     End Sub
@@ -42,6 +48,41 @@ Public Module App
                                                Return True
                                            End Function)))
         Return Text
+    End Function
+
+    ''' <summary>The folder that the stand-in web host (stubs/WebHost) serves.</summary>
+    Public ReadOnly Served As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+    Private HostAddress As String
+
+    ''' <summary>The address of the stand-in web host on this machine, started on first use.</summary>
+    Public Function Host() As String
+        If HostAddress Is Nothing Then
+            Dim Free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            Free.Start()
+            Dim Port As Integer = CType(Free.LocalEndpoint, Net.IPEndPoint).Port
+            Free.Stop()
+            Dim Server As Process = Process.Start(New ProcessStartInfo("mono", $"WebHost.exe {Port} ""{Served}""") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory})
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Server.Kill()
+            HostAddress = $"http://127.0.0.1:{Port}/"
+            Assert.True(WaitFor(Function()
+                                    Try
+                                        Call New Net.WebClient().DownloadString(HostAddress)
+                                    Catch Problem As Net.WebException
+                                        Return Problem.Status = Net.WebExceptionStatus.ProtocolError
+                                    End Try
+                                    Return True
+                                End Function))
+        End If
+        Return HostAddress
+    End Function
+
+    ''' <summary>Puts an xdg-open first on PATH that writes what it is handed into the file returned.</summary>
+    Public Function XdgOpen() As String
+        Dim Bin As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        File.WriteAllText(Path.Combine(Bin, "xdg-open"), $"#!/bin/sh{vbLf}echo ""$1"" > {Path.Combine(Bin, "handed")}{vbLf}")
+        Run("chmod", "+x " + Path.Combine(Bin, "xdg-open"))
+        Environment.SetEnvironmentVariable("PATH", Bin + ":" + Environment.GetEnvironmentVariable("PATH"))
+        Return Path.Combine(Bin, "handed")
     End Function
 
     Public Function WaitFor(Condition As Func(Of Boolean)) As Boolean

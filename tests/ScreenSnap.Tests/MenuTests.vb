@@ -20,12 +20,7 @@ Public Class MenuTests
 
     <Fact>
     Public Sub BrowseHandsTheSaveFolderToXdgOpen()
-        ' xdg-open is stood in for by a script that writes down what it is handed.
-        Dim Bin As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
-        Dim Handed As String = Path.Combine(Bin, "handed")
-        File.WriteAllText(Path.Combine(Bin, "xdg-open"), $"#!/bin/sh{vbLf}echo ""$1"" > {Handed}{vbLf}")
-        Run("chmod", "+x " + Path.Combine(Bin, "xdg-open"))
-        Environment.SetEnvironmentVariable("PATH", Bin + ":" + Environment.GetEnvironmentVariable("PATH"))
+        Dim Handed As String = XdgOpen()
         Ui(Sub()
                My.Settings.Reset()
                My.Forms.Form1.MenuItem8.PerformClick()

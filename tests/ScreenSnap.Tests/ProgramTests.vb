@@ -52,8 +52,23 @@ Public Class ProgramTests
             Assert.True(Program.WaitForExit(30000))
             Dim Saved As String = File.ReadAllText(Directory.GetFiles(Home, "user.config", SearchOption.AllDirectories).Single())
             Assert.Matches("name=""SaveToDesktop""[^/]*<value>True<", Saved)
+            Assert.Contains("<value>https://api.imgur.com/3/image</value>", Saved) ' a default is saved as it is
         Finally
             If Not Program.HasExited Then Program.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RestartAsAdminStartsANewInstanceAndExits()
+        Dim Program As Process = Start()
+        Try
+            OpenSettings()
+            Xdotool($"mousemove {Screen.Width \ 2 + 208} {Screen.Height \ 2 + 47} click 1")
+            Assert.True(Program.WaitForExit(30000))
+            Assert.True(WaitFor(Function() Run("pgrep", "-f ScreenSnap\.exe") <> ""))
+        Finally
+            If Not Program.HasExited Then Program.Kill()
+            Run("pkill", "-f ScreenSnap\.exe")
         End Try
     End Sub
 End Class
