@@ -360,8 +360,8 @@ Public Class Form1
         Form4.Hide()
         Me.Hide()
         ' The update check runs on a worker thread so the network calls do not block startup.
-        ' It reads My.Settings there, so they are read here first: My.Application is one per thread,
-        ' and only this thread's saves the settings on exit.
+        ' The worker reads My.Settings. Read here first, they save on this thread's exit: My.Settings
+        ' hooks its save to the My.Application of the thread that reads it first, one per thread.
         Dim PingHost As String = My.Settings.PingHost
         BackgroundWorker1.RunWorkerAsync()
     End Sub
