@@ -42,10 +42,13 @@ Public Class Form1
 
         ' Only the primary screen is captured. Other monitors are left out.
         Dim rect As Rectangle = Screen.PrimaryScreen.Bounds 'get bounds of main screen
+        ScreenSnap.Dispose()
         ScreenSnap = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format32bppArgb) 'get ready to draw on bitmap
         Dim graph As Graphics = Graphics.FromImage(ScreenSnap)
         graph.CopyFromScreen(rect.X, rect.Y, 0, 0, rect.Size, CopyPixelOperation.SourceCopy) 'draw
+        graph.Dispose()
 
+        If CapturedImage IsNot Nothing Then CapturedImage.Dispose()
         CapturedImage = ScreenSnap
 
         CaptureDay = Today.Day
@@ -102,15 +105,15 @@ Public Class Form1
             CapturedImage.Save(Checkforfolder, System.Drawing.Imaging.ImageFormat.Jpeg)
         End If
 
+        If My.Settings.SaveFolder = Nothing Then
+            LastSS = Appdata + "\ScreenSnaps" + "\" + SaveSnap.FileName + ".jpg"
+        Else
+            LastSS = My.Settings.SaveFolder + "\" + SaveSnap.FileName + ".jpg"
+        End If
+
         If My.Settings.SaveToDesktop = False Then
             NotifyIcon1.BalloonTipTitle = "ScreenSnap Taken"
             NotifyIcon1.BalloonTipText = "A ScreenSnap has been taken!"
-
-            If My.Settings.SaveFolder = Nothing Then
-                LastSS = Appdata + "\ScreenSnaps" + "\" + SaveSnap.FileName + ".jpg"
-            Else
-                LastSS = My.Settings.SaveFolder + "\" + SaveSnap.FileName + ".jpg"
-            End If
 
             NotifyIcon1.BalloonTipIcon = ToolTipIcon.Info
             NotifyIcon1.Visible = True
@@ -158,10 +161,13 @@ Public Class Form1
         ScreenSnap.SetResolution(300, 300)
 
         Dim rect As Rectangle = Screen.PrimaryScreen.Bounds 'get bounds of main screen
+        ScreenSnap.Dispose()
         ScreenSnap = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format32bppArgb) 'get ready to draw on bitmap
         Dim graph As Graphics = Graphics.FromImage(ScreenSnap)
         graph.CopyFromScreen(rect.X, rect.Y, 0, 0, rect.Size, CopyPixelOperation.SourceCopy) 'draw
+        graph.Dispose()
 
+        If CapturedImage IsNot Nothing Then CapturedImage.Dispose()
         CapturedImage = ScreenSnap
 
         CaptureDay = Today.Day
@@ -289,8 +295,8 @@ Public Class Form1
 
     ''' <summary>
     ''' Posts the file as base64 in the "image" field with a Client-ID header and returns the first
-    ''' "link" value found in the reply. Any exception shows a message and returns "Failed!". A
-    ''' reply with no link yields "".
+    ''' "link" value found in the reply. Any exception shows a message and returns "", as a reply
+    ''' with no link does, so callers treat it as no upload.
     ''' </summary>
     Function UploadImage(ByVal image As String)
         Dim MyWebClient As New Net.WebClient
@@ -316,7 +322,7 @@ Public Class Form1
             Return Res
         Catch ex As Exception
             MessageBox.Show("ScreenSnap encountered an error! " + ex.Message)
-            Res = "Failed!"
+            Res = ""
             Return Res
         End Try
     End Function
@@ -376,6 +382,7 @@ Public Class Form1
             Dim PastebinReader As New System.IO.StreamReader(PastebinResponse.GetResponseStream)
             Dim PastebinString As String = PastebinReader.ReadToEnd
             Dim FromPastebin As String = PastebinReader.ReadToEnd
+            PastebinResponse.Close()
 
             ' The version file must contain "<ss>", or indexing (1) throws. FromPastebin gets the
             ' text up to the next "<", and PastebinString gets the text up to the next space for
@@ -389,9 +396,9 @@ Public Class Form1
             NewVersion = Application.ProductVersion
 
 
-            ' Contains, not equality. Any version text that includes the running ProductVersion
-            ' counts as current.
-            If FromPastebin.Contains(NewVersion) Then
+            ' The version text, less the spaces around it, must equal the running ProductVersion to
+            ' count as current: 1.0.0.1 is newer than 1.0.0.
+            If FromPastebin.Trim() = NewVersion Then
                 UpdateURL = "None"
             Else
                 Dim GetGist As Net.HttpWebRequest = System.Net.WebRequest.Create(My.Settings.VersionURL)
@@ -399,6 +406,7 @@ Public Class Form1
                 Dim GistStream As System.IO.Stream = GetGistResponse.GetResponseStream()
                 Dim GistReader As New System.IO.StreamReader(GistStream)
                 Dim GistString As String = GistReader.ReadToEnd()
+                GetGistResponse.Close()
 
                 ' When versions differ the file must also contain "<sslink>". The text after it,
                 ' up to the next "<", becomes UpdateURL.
@@ -455,7 +463,7 @@ Public Class Form1
         Dim DesktopFile As String = Desktop + "\" + SaveSnap.FileName + ".jpeg"
 
         If System.IO.File.Exists(SavedFile) Then
-            System.IO.File.Copy(SavedFile, DesktopFile)
+            System.IO.File.Copy(SavedFile, DesktopFile, True) ' saving the same capture again replaces its copy
             NotifyIcon1.BalloonTipTitle = "ScreenSnap Saved"
             NotifyIcon1.BalloonTipText = "Your last ScreenSnap has been saved to your desktop!"
             NotifyIcon1.BalloonTipIcon = ToolTipIcon.Info

@@ -36,18 +36,24 @@ Public Class Form3
     End Sub
 
     Private Sub MaterialCheckBox1_MouseClick(sender As Object, e As MouseEventArgs) Handles MaterialCheckBox1.MouseClick
-        ' Any failure below jumps to Err, which leaves OpenStartup unchanged and unchecks the box.
+        ' Any failure below jumps to Err, which leaves OpenStartup unchanged and shows it in the box.
         On Error GoTo Err
 
         If My.Settings.OpenStartup Then
             ' The startup entry lives under HKLM, so changing it needs administrator rights; the
             ' value name is the product name.
-            My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(Application.ProductName)
+            With My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                .DeleteValue(Application.ProductName)
+                .Close()
+            End With
             My.Settings.OpenStartup = False
             MaterialCheckBox1.Checked = False
             My.Settings.Save()
         Else
-            My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).SetValue(Application.ProductName, Application.ExecutablePath)
+            With My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                .SetValue(Application.ProductName, Application.ExecutablePath)
+                .Close()
+            End With
             My.Settings.OpenStartup = True
             MaterialCheckBox1.Checked = True
             My.Settings.Save()
@@ -55,7 +61,7 @@ Public Class Form3
         Exit Sub
 Err:
         MsgBox("ScreenSnap requires Administrative privileges to complete this action. Please restart as Admin.")
-        MaterialCheckBox1.Checked = False
+        MaterialCheckBox1.Checked = My.Settings.OpenStartup
     End Sub
 
     Private Sub MaterialCheckBox2_MouseClick(sender As Object, e As MouseEventArgs) Handles MaterialCheckBox2.MouseClick
@@ -76,7 +82,11 @@ Err:
         ' exits.
         proc.StartInfo.FileName = IO.Path.Combine(Application.StartupPath, "ScreenSnap.exe")
         proc.StartInfo.Verb = "runas"
-        proc.Start()
+        Try
+            proc.Start()
+        Catch ex As System.ComponentModel.Win32Exception
+            Exit Sub ' the elevation prompt was declined: this instance keeps running
+        End Try
         Form1.NotifyIcon1.Dispose() ' as Close does: under Mono a tray icon left to the finalizer can hang the exit
         Application.Exit()
     End Sub

@@ -21,6 +21,7 @@ Public Class CaptureTests
            End Sub)
         Name = Ui(Function() My.Forms.Form1.SaveSnap.FileName) + ".jpg"
         Assert.Equal(Screen.PrimaryScreen.Bounds.Size, JpegSize(Path.Combine(Chosen, Name)))
+        Assert.EndsWith(Name, Ui(Function() My.Forms.Form1.LastSS)) ' this capture is the last one
         Assert.Equal(Screen.PrimaryScreen.Bounds.Size, JpegSize(Path.Combine(Desktop, Name)))
         Ui(Sub() My.Settings.Reset())
     End Sub

@@ -13,6 +13,7 @@ Public Class MenuTests
         Ui(Sub()
                My.Forms.Form1.MenuItem1.PerformClick()
                My.Forms.Form1.MenuItem7.PerformClick()
+               My.Forms.Form1.MenuItem7.PerformClick() ' twice for the same capture
            End Sub)
         Dim Name As String = Ui(Function() My.Forms.Form1.SaveSnap.FileName)
         Assert.Equal(File.ReadAllBytes(Path.Combine(SnapFolder, Name + ".jpg")), File.ReadAllBytes(Path.Combine(Desktop, Name + ".jpeg")))

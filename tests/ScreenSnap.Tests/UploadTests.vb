@@ -59,7 +59,6 @@ Public Class UploadTests
                My.Forms.Form1.MenuItem16.PerformClick()
            End Sub, False)
         Assert.StartsWith("ScreenSnap encountered an error! ", Answer(DialogResult.OK))
-        Assert.Equal("Failed!", Answer(DialogResult.OK))
 
         Ui(Sub()
                My.Forms.Form1.MenuItem1.PerformClick()
