@@ -41,7 +41,9 @@ Public Class Form4
         If mRect.Width = 0 OrElse mRect.Height = 0 Then Exit Sub
 
         Dim ScreenSnap As New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format32bppArgb)
-        Graphics.FromImage(ScreenSnap).CopyFromScreen(rect.Location, Point.Empty, rect.Size, CopyPixelOperation.SourceCopy)
+        Using Graph As Graphics = Graphics.FromImage(ScreenSnap)
+            Graph.CopyFromScreen(rect.Location, Point.Empty, rect.Size, CopyPixelOperation.SourceCopy)
+        End Using
 
         Dim Taken As DateTime = DateTime.Now
         Dim Folder As String = My.Settings.SaveFolder
@@ -50,6 +52,7 @@ Public Class Form4
         End If
         Directory.CreateDirectory(Folder)
         Form1.SaveSnap.FileName = Taken.ToString("yyyy-MM-dd_H-m-s-") & Taken.Millisecond
+        If Form1.CapturedImage IsNot Nothing Then Form1.CapturedImage.Dispose()
         Form1.CapturedImage = ScreenSnap
         Form1.LastSS = Path.Combine(Folder, Form1.SaveSnap.FileName + ".jpg")
         ScreenSnap.Save(Form1.LastSS, Imaging.ImageFormat.Jpeg)
