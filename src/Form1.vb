@@ -18,8 +18,8 @@ Public Class Form1
 
     ''' <summary>
     ''' Wraps GetAsyncKeyState from user32. It returns nonzero when the key is down or has been
-    ''' pressed since the last call. Callers pass Windows virtual-key codes: 19 Pause, 27 Escape, 36
-    ''' Home, 44 Print Screen.
+    ''' pressed since the last call. Callers pass Windows virtual-key codes, which the Keys values
+    ''' Pause, Escape, Home and PrintScreen carry.
     ''' </summary>
     Private Declare Function GetKeyPress Lib "user32" Alias "GetAsyncKeyState" (ByVal key As Int32) As Int32
 
@@ -336,21 +336,21 @@ Public Class Form1
             ' would be taken by the plain Print Screen branch and never upload. And is bitwise
             ' here, so the pair matches when both results share a set bit, such as the high "down"
             ' bit.
-            If (GetKeyPress(36) And GetKeyPress(44)) Then
+            If (GetKeyPress(Keys.Home) And GetKeyPress(Keys.PrintScreen)) Then
                 FullScreenWithUpload()
                 ControlActive = True
-            ElseIf (GetKeyPress(44)) Then
+            ElseIf (GetKeyPress(Keys.PrintScreen)) Then
                 FullScreenNoUpload()
                 ControlActive = True
-            ElseIf (GetKeyPress(36) And GetKeyPress(19)) Then
+            ElseIf (GetKeyPress(Keys.Home) And GetKeyPress(Keys.Pause)) Then
                 uploadcustom = True
                 CustomScreenWithUpload()
                 ControlActive = True
-            ElseIf (GetKeyPress(19)) Then
+            ElseIf (GetKeyPress(Keys.Pause)) Then
                 uploadcustom = False
                 CustomScreenNoUpload()
                 ControlActive = True
-            ElseIf (GetKeyPress(27)) Then
+            ElseIf (GetKeyPress(Keys.Escape)) Then
                 Form4.Hide()
                 ControlActive = True
             End If
@@ -507,7 +507,7 @@ Public Class Form1
     Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
         ' A zero result for all three keys means none is held, so the next press in Timer1 may
         ' trigger a capture again.
-        If (GetKeyPress(36) = 0 And GetKeyPress(44) = 0 And GetKeyPress(19) = 0) Then
+        If (GetKeyPress(Keys.Home) = 0 And GetKeyPress(Keys.PrintScreen) = 0 And GetKeyPress(Keys.Pause) = 0) Then
             ControlActive = False
             Timer1.Enabled = True
         End If
