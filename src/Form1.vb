@@ -37,13 +37,9 @@ Public Class Form1
         ' The form is made transparent before CopyFromScreen so it is not drawn into the capture.
         Me.Opacity = 0
 
-        Dim ScreenSnap As New Bitmap(800, 1000, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
-        ScreenSnap.SetResolution(300, 300)
-
         ' Only the primary screen is captured. Other monitors are left out.
         Dim rect As Rectangle = Screen.PrimaryScreen.Bounds 'get bounds of main screen
-        ScreenSnap.Dispose()
-        ScreenSnap = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format32bppArgb) 'get ready to draw on bitmap
+        Dim ScreenSnap As New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format32bppArgb) 'get ready to draw on bitmap
         Dim graph As Graphics = Graphics.FromImage(ScreenSnap)
         graph.CopyFromScreen(rect.X, rect.Y, 0, 0, rect.Size, CopyPixelOperation.SourceCopy) 'draw
         graph.Dispose()
@@ -157,12 +153,8 @@ Public Class Form1
 
         Me.Opacity = 0
 
-        Dim ScreenSnap As New Bitmap(800, 1000, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
-        ScreenSnap.SetResolution(300, 300)
-
         Dim rect As Rectangle = Screen.PrimaryScreen.Bounds 'get bounds of main screen
-        ScreenSnap.Dispose()
-        ScreenSnap = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format32bppArgb) 'get ready to draw on bitmap
+        Dim ScreenSnap As New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format32bppArgb) 'get ready to draw on bitmap
         Dim graph As Graphics = Graphics.FromImage(ScreenSnap)
         graph.CopyFromScreen(rect.X, rect.Y, 0, 0, rect.Size, CopyPixelOperation.SourceCopy) 'draw
         graph.Dispose()
