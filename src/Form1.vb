@@ -94,11 +94,11 @@ Public Class Form1
         If My.Settings.SaveFolder = Nothing Then
             ' The save path here must match the one rebuilt below for LastSS, the upload and the
             ' desktop copy, or those steps look for a file that was not written.
-            Dim Auto As String = System.IO.Path.Combine(Appdata, "ScreenSnaps", SaveSnap.FileName + ".jpg")
-            CapturedImage.Save(Auto, System.Drawing.Imaging.ImageFormat.Jpeg)
+            Dim SavePath As String = System.IO.Path.Combine(Appdata, "ScreenSnaps", SaveSnap.FileName + ".jpg")
+            CapturedImage.Save(SavePath, System.Drawing.Imaging.ImageFormat.Jpeg)
         Else
-            Dim Checkforfolder As String = System.IO.Path.Combine(My.Settings.SaveFolder, SaveSnap.FileName + ".jpg")
-            CapturedImage.Save(Checkforfolder, System.Drawing.Imaging.ImageFormat.Jpeg)
+            Dim SavePath As String = System.IO.Path.Combine(My.Settings.SaveFolder, SaveSnap.FileName + ".jpg")
+            CapturedImage.Save(SavePath, System.Drawing.Imaging.ImageFormat.Jpeg)
         End If
 
         If My.Settings.SaveFolder = Nothing Then
@@ -200,11 +200,11 @@ Public Class Form1
         End If
 
         If My.Settings.SaveFolder = Nothing Then
-            Dim Auto As String = System.IO.Path.Combine(Appdata, "ScreenSnaps", SaveSnap.FileName + ".jpg")
-            CapturedImage.Save(Auto, System.Drawing.Imaging.ImageFormat.Jpeg)
+            Dim SavePath As String = System.IO.Path.Combine(Appdata, "ScreenSnaps", SaveSnap.FileName + ".jpg")
+            CapturedImage.Save(SavePath, System.Drawing.Imaging.ImageFormat.Jpeg)
         Else
-            Dim Checkforfolder As String = System.IO.Path.Combine(My.Settings.SaveFolder, SaveSnap.FileName + ".jpg")
-            CapturedImage.Save(Checkforfolder, System.Drawing.Imaging.ImageFormat.Jpeg)
+            Dim SavePath As String = System.IO.Path.Combine(My.Settings.SaveFolder, SaveSnap.FileName + ".jpg")
+            CapturedImage.Save(SavePath, System.Drawing.Imaging.ImageFormat.Jpeg)
         End If
 
         ' The upload reads the file just saved, so it must come after the Save calls.
