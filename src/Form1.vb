@@ -224,12 +224,10 @@ Public Class Form1
 
         If My.Settings.SaveToDesktop = False Then
             If Not Upload = "" Then
-                Dim Res = Upload
                 ' Strips ".jpg" anywhere in the link. Example: a returned b.jpg becomes b.
-                Res = Res.Replace(".jpg", "")
                 ' TextBox1 is a vehicle for the clipboard: SelectAll followed by Copy puts the
                 ' link there.
-                TextBox1.Text = Res
+                TextBox1.Text = Upload.Replace(".jpg", "")
                 TextBox1.SelectAll()
                 TextBox1.Copy()
                 NotifyIcon1.BalloonTipTitle = "ScreenSnap Uploaded"
@@ -240,9 +238,7 @@ Public Class Form1
             End If
         Else
             If Not Upload = "" Then
-                Dim Res = Upload
-                Res = Res.Replace(".jpg", "")
-                TextBox1.Text = Res
+                TextBox1.Text = Upload.Replace(".jpg", "")
                 TextBox1.SelectAll()
                 TextBox1.Copy()
 
@@ -293,7 +289,6 @@ Public Class Form1
     Function UploadImage(ByVal image As String)
         Dim MyWebClient As New Net.WebClient
         MyWebClient.Headers.Add("Authorization", "Client-ID " + ClientId)
-        Dim Res As String
 
         Dim values As New System.Collections.Specialized.NameValueCollection
         Try
@@ -306,16 +301,10 @@ Public Class Form1
             Dim RegexObj As New System.Text.RegularExpressions.Regex("link"":""(.*?)""")
             Dim MatchResult As System.Text.RegularExpressions.Match = RegexObj.Match(sResponse)
 
-            Dim Match As String
-
-            Match = MatchResult.ToString()
-            Dim resultx As String = Match.Replace("link"":""", "").Replace("""", "").Replace("\/", "/")
-            Res = resultx
-            Return Res
+            Return MatchResult.ToString().Replace("link"":""", "").Replace("""", "").Replace("\/", "/")
         Catch ex As Exception
             MessageBox.Show("ScreenSnap encountered an error! " + ex.Message)
-            Res = ""
-            Return Res
+            Return ""
         End Try
     End Function
 
@@ -373,7 +362,7 @@ Public Class Form1
             Dim PastebinResponse As Net.HttpWebResponse = ReadPastebin.GetResponse
             Dim PastebinReader As New System.IO.StreamReader(PastebinResponse.GetResponseStream)
             Dim PastebinString As String = PastebinReader.ReadToEnd
-            Dim FromPastebin As String = PastebinReader.ReadToEnd
+            Dim FromPastebin As String
             PastebinResponse.Close()
 
             ' The version file must contain "<ss>", or indexing (1) throws. FromPastebin gets the
@@ -382,8 +371,7 @@ Public Class Form1
             Dim VersionNumber As String = Split(PastebinString, "<ss>")(1)
             FromPastebin = VersionNumber.Split("<")(0)
 
-            Dim UpdateVersionNumber As String = Split(PastebinString, "<ss>")(1)
-            PastebinString = UpdateVersionNumber.Split(" ")(0)
+            PastebinString = VersionNumber.Split(" ")(0)
 
             NewVersion = Application.ProductVersion
 
@@ -513,13 +501,7 @@ Public Class Form1
         Upload = UploadImage(LastSS)
 
         If Not Upload = "" Then
-            Dim Res = Upload
-            Res = Res.Replace(".jpg", "")
-            Upload = Res
-
-
-            Dim URL As String
-            URL = String.Copy(Upload)
+            Upload = Upload.Replace(".jpg", "")
 
             MsgBox(Upload)
             NotifyIcon1.BalloonTipTitle = "ScreenSnap Uploaded"
