@@ -357,7 +357,7 @@ Public Class Form1
         ' The whole update check is skipped when the ping fails, leaving UpdateURL empty, which
         ' MenuItem13 treats as no update.
         If My.Computer.Network.Ping(My.Settings.PingHost) Then
-            Dim NewVersion As String
+            Dim RunningVersion As String
             Dim ReadPastebin As Net.HttpWebRequest = System.Net.WebRequest.Create(My.Settings.VersionURL)
             Dim PastebinResponse As Net.HttpWebResponse = ReadPastebin.GetResponse
             Dim PastebinReader As New System.IO.StreamReader(PastebinResponse.GetResponseStream)
@@ -373,12 +373,12 @@ Public Class Form1
 
             PastebinString = VersionNumber.Split(" ")(0)
 
-            NewVersion = Application.ProductVersion
+            RunningVersion = Application.ProductVersion
 
 
             ' The version text, less the spaces around it, must equal the running ProductVersion to
             ' count as current: 1.0.0.1 is newer than 1.0.0.
-            If FromPastebin.Trim() = NewVersion Then
+            If FromPastebin.Trim() = RunningVersion Then
                 UpdateURL = "None"
             Else
                 Dim GetGist As Net.HttpWebRequest = System.Net.WebRequest.Create(My.Settings.VersionURL)
