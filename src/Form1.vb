@@ -403,11 +403,11 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub MenuItem1_Click(sender As Object, e As EventArgs) Handles MenuItem1.Click '#1 fs capture
+    Private Sub MenuItem1_Click(sender As Object, e As EventArgs) Handles MenuItem1.Click 'fs capture
         FullScreenNoUpload()
     End Sub
 
-    Private Sub MenuItem2_Click(sender As Object, e As EventArgs) Handles MenuItem2.Click '#2 fs capture upload
+    Private Sub MenuItem2_Click(sender As Object, e As EventArgs) Handles MenuItem2.Click 'fs capture upload
         FullScreenWithUpload()
     End Sub
 
@@ -421,16 +421,16 @@ Public Class Form1
         CustomScreenNoUpload()
     End Sub
 
-    Private Sub MenuItem11_Click(sender As Object, e As EventArgs) Handles MenuItem11.Click '#3 quit
+    Private Sub MenuItem11_Click(sender As Object, e As EventArgs) Handles MenuItem11.Click 'quit
         NotifyIcon1.Dispose() ' under Mono a tray icon left to the finalizer can hang the exit
         Application.Exit()
     End Sub
 
-    Private Sub MenuItem15_Click(sender As Object, e As EventArgs) Handles MenuItem15.Click '#4 about
+    Private Sub MenuItem15_Click(sender As Object, e As EventArgs) Handles MenuItem15.Click 'about
         Form2.Show()
     End Sub
 
-    Private Sub MenuItem12_Click(sender As Object, e As EventArgs) Handles MenuItem12.Click '#5 settings
+    Private Sub MenuItem12_Click(sender As Object, e As EventArgs) Handles MenuItem12.Click 'settings
         Form3.Show()
     End Sub
 
